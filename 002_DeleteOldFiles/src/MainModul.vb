@@ -455,10 +455,10 @@ err1:
                 Else
                     If blDeleteToRecycleBin = False Then
                         ' OnlyErrorDialogs lets a system dialog appear if the deletion fails.
-                        My.Computer.FileSystem.DeleteFile(strFindFileSub, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
+                        FileIO.FileSystem.DeleteFile(strFindFileSub, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
                         deleteFileList = deleteFileList + strFindFileSub + ";" & vbCrLf
                     Else
-                        My.Computer.FileSystem.DeleteFile(strFindFileSub, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
+                        FileIO.FileSystem.DeleteFile(strFindFileSub, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
                         deleteFileList = deleteFileList + strFindFileSub + ";" & vbCrLf
                     End If
                 End If
@@ -473,10 +473,10 @@ err1:
                     deleteFileList = deleteFileList + strFindFileSub + ";" & vbCrLf
                 Else
                     If blDeleteToRecycleBin = False Then
-                        My.Computer.FileSystem.DeleteFile(strFindFileSub, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
+                        FileIO.FileSystem.DeleteFile(strFindFileSub, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
                         deleteFileList = deleteFileList + strFindFileSub + ";" & vbCrLf
                     Else
-                        My.Computer.FileSystem.DeleteFile(strFindFileSub, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
+                        FileIO.FileSystem.DeleteFile(strFindFileSub, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
                         deleteFileList = deleteFileList + strFindFileSub + ";" & vbCrLf
                     End If
                 End If
