@@ -1,5 +1,3 @@
-Imports ConfiguratorDOF
-
 ' Drives the configurator's forms as a user does: fields are filled and buttons clicked. Runs
 ' under an X display (xvfb-run); no test reaches a message box or a file or folder dialog.
 Public Class MainFormTests
