@@ -81,7 +81,7 @@ Public Class frmMainForm
         ' On first run for this user, ShowAttentionForm is written as "0" so that the Windows 7
         ' notice is shown. Registry.SetValue creates the key if it is still absent.
         If (Registry.CurrentUser.OpenSubKey("SOFTWARE\\DeleteOldFiles\\") Is Nothing) Then
-            Registry.CurrentUser.CreateSubKey("HKEY_CURRENT_USER\SOFTWARE\DeleteOldFiles\")
+            Registry.CurrentUser.CreateSubKey("SOFTWARE\DeleteOldFiles\").Close()
             Registry.SetValue("HKEY_CURRENT_USER\SOFTWARE\DeleteOldFiles\", "ShowAttentionForm", "0")
         End If
         ' Задаем  tab index главной формы 
@@ -386,13 +386,14 @@ Public Class frmMainForm
     ' Описание кнопки добавления команд перед записью их в bat-файл 
     Private Sub btnAddExpression_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddExpression.Click
         Dim strExpressionBuffer As String
+        Dim strNewExpression As String = CreateDeleteOldFileString()
         ' записываем предыдущие команды в переменную
         strExpressionBuffer = txtExpressionDF.Text
         ' Добавляем новую команду через пустую строку
-        strExpressionBuffer = strExpressionBuffer + vbNewLine + vbNewLine & CreateDeleteOldFileString()
+        strExpressionBuffer = strExpressionBuffer + vbNewLine + vbNewLine & strNewExpression
         ' The buffer is written back only when a command was produced, so a failed validation
         ' keeps the existing commands.
-        If CreateDeleteOldFileString() <> "" Then
+        If strNewExpression <> "" Then
             txtExpressionDF.Text = strExpressionBuffer
         End If
     End Sub
@@ -617,7 +618,7 @@ Public Class frmMainForm
         End If
 
         ' Проверка на заполнение директории для лог- файлов 
-        If txtLogFolder.Text = "" And rbLogInInputFolder.Checked = True And rbLogInInputFolder.Checked = True Then
+        If txtLogFolder.Text = "" And rbLogInInputFolder.Checked = True And blEnableLog = True Then
             MsgBox("Введите путь к Log файлу!", MsgBoxStyle.Information, "Внимание")
             Return ""
         End If
@@ -831,7 +832,7 @@ Public Class frmMainForm
 
         ' The help file is expected beside the configurator's own executable, not in the utility's
         ' folder.
-        strHC = "hh.exe " & strPathHC & "\" & "dof_help.chm"
+        strHC = "hh.exe """ & strPathHC & "\" & "dof_help.chm"""
         ' With Wait set to True and a 100 ms timeout, Shell returns after at most 100 ms. The form
         ' stays responsive while help is open.
         Shell(strHC, AppWinStyle.NormalFocus, True, 100)

@@ -56,9 +56,9 @@ Module MainModul
 
         Dim countParamsMode As Integer
 
-        ' Any runtime error here or in a called routine jumps to err1, which reports whatever
-        ' intErrStatus holds, usually 0. Examples are a missing value after the last option or a
-        ' non-numeric interval. No log is written in that case.
+        ' Any runtime error here or in a called routine, other than a failed deletion, jumps to
+        ' err1, which reports whatever intErrStatus holds, usually 0. Examples are a missing value
+        ' after the last option or a non-numeric interval. No log is written in that case.
         On Error GoTo err1
 
         GetWindowsVersion()
@@ -182,8 +182,8 @@ Module MainModul
             Next '(params 2)
             'проверка на сравнение наименования исключенного директория с одним из вызываемых
             If blExludeDirectory = True Then
-                ' Each comma-separated entry is compared exactly with -p as typed. The same folder
-                ' written with another case or a trailing backslash does not match.
+                ' Each comma-separated entry is compared with -p as typed, ignoring case and a
+                ' trailing backslash.
                 blComparisonResult = ComparisonDirectory(strExludeDirectory, strParentDir)
                 If blComparisonResult = True Then
                     intErrStatus = 6
@@ -266,7 +266,7 @@ Module MainModul
             DeleteFilesFromParentDirectory(strParentDir)
             If blDeleteDirectory = True Then
                 'удаляем пустые каталоги в указанной директории
-                DeleteFoldersFromParentDirectory(strParentDir)
+                DeleteFoldersFromSubDirectory(strParentDir)
             End If
         End If
 
@@ -437,6 +437,8 @@ err1:
         Dim compRes As Integer
         Dim currentExtension As String
 
+        ' A file that cannot be deleted is reported and left off the list; the run goes on.
+        On Error GoTo errDelete
         ' Without -et, any mask other than exactly "*.*" is checked again by extension. With -et
         ' the mask is not rechecked, and only the excluded types filter the file.
         If blExludeTypeSub = False Then
@@ -482,6 +484,9 @@ err1:
                 End If
             End If
         End If
+        Return
+errDelete:
+        Console.WriteLine("Ошибка. Файл " & strFindFileSub & " не удален: " & Err.Description)
     End Sub    'удаление файла в зависимости от переметров отвечающих за то, будут ли удаляться все файлы или только файлы
     'с не исключаемой маский(файлы подходящие под маску при этом не исключаемой маской
     Function ComparisonExtension(ByVal strExtentions As String, ByVal strCurrentExtension As String)
@@ -504,9 +509,10 @@ err1:
         'начиная с точки
         For intI = 0 To intMaskNumber - 1
             ' Each entry is cut to start at its first dot: "*.log" becomes ".log" and "a.tar.gz"
-            ' becomes ".tar.gz". An entry with no dot makes IndexOf return -1, and Substring then
-            ' throws.
+            ' becomes ".tar.gz". An entry with no dot is taken as the extension itself: "log"
+            ' becomes ".log" and "*" becomes ".*".
             intChar = strCurrentArr(intI).ToString.IndexOf(".")
+            If intChar = -1 Then strCurrentArr(intI) = "." & strCurrentArr(intI) : intChar = 0
             strCurrentArr(intI) = strCurrentArr(intI).ToString.Substring(intChar)
         Next
         'в приведенном ниже фрагменте кода анализируется полученный массив с расширениями
@@ -515,9 +521,8 @@ err1:
             If strCurrentArr(intI) = ".*" Then
                 intSring = 0
             Else
-                ' String.Compare is case-sensitive here, so ".LOG" does not match ".log". ".*"
-                ' matches every extension.
-                intSring = String.Compare(strCurrentArr(intI), strCurrentExtension)
+                ' The comparison ignores case, so ".LOG" matches ".log". ".*" matches every extension.
+                intSring = String.Compare(strCurrentArr(intI), strCurrentExtension, True)
             End If
 
             If intSring = 0 Then
@@ -529,8 +534,8 @@ err1:
     End Function
 
     ''' <summary>
-    ''' Returns True when any comma-separated entry equals the path exactly. Entries must be in the
-    ''' full-path form that GetDirectoryInfo(...).FullName produces.
+    ''' Returns True when any comma-separated entry equals the path, ignoring case and a trailing
+    ''' backslash. Entries must be full paths, as GetDirectoryInfo(...).FullName produces.
     ''' </summary>
     Function ComparisonDirectory(ByVal strExludeDirectory As String, ByVal strCurrentDirectory As String)
         'в приведенной ниже функции сравнивается имя текущей директории с именами
@@ -545,7 +550,7 @@ err1:
         intCompDir = strCompDirArr.Length
 
         For intI = 0 To intCompDir - 1
-            If strCompDirArr(intI) = strCurrentDirectory Then
+            If String.Compare(strCompDirArr(intI).TrimEnd("\"c), strCurrentDirectory.TrimEnd("\"c), True) = 0 Then
                 blCompFull = True
 
             End If
@@ -593,6 +598,8 @@ err1:
         ' them.
         countDirectoryInDirectory = 0
         countFilesInDirectory = 0
+        ' A folder that cannot be deleted is reported and left off the list; the run goes on.
+        On Error GoTo errDelete
 
         'В приведенном фрагменте кода вычисляется количество подкаталогов в указанном каталоге
         For Each strFindFolder In My.Computer.FileSystem.GetDirectories(strPath)
@@ -613,13 +620,16 @@ err1:
                     My.Computer.FileSystem.DeleteDirectory(strPath, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
                 Else
                     ' If anything appears in the folder between the count and this call, the
-                    ' exception ends the run through err1.
+                    ' folder is reported at errDelete and kept.
                     My.Computer.FileSystem.DeleteDirectory(strPath, FileIO.DeleteDirectoryOption.ThrowIfDirectoryNonEmpty)
                 End If
                 deleteFolderList = deleteFolderList + strPath + ";" & vbCrLf
             End If
         End If
 
+        Return
+errDelete:
+        Console.WriteLine("Ошибка. Каталог " & strPath & " не удален: " & Err.Description)
     End Sub
 
     Public Sub DeleteFoldersFromSubDirectory(ByVal strPath As String)

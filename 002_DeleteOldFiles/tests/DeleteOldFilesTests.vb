@@ -98,15 +98,20 @@ Public Class DeleteOldFilesTests
         Dim deep = MakeFile("a\old.log", 60)
         Dim kept = MakeFile("b\new.log", 0)
         Directory.CreateDirectory(Path.Combine(folder, "c"))
-        Run("-dch", "-p", folder, "-i", "30", "-m", "*.log")
+        Run("-dch", "-p", folder, "-i", "30", "-m", "*.log", "-d")
         Assert.False(IO.File.Exists(top))
         Assert.True(IO.File.Exists(deep))
+        Assert.False(Directory.Exists(Path.Combine(folder, "c")))
 
         Dim output = Run("-dch", "-p", folder, "-i", "30", "-m", "*.log", "-r", "-d")
         Assert.False(Directory.Exists(Path.Combine(folder, "a")))
-        Assert.False(Directory.Exists(Path.Combine(folder, "c")))
         Assert.True(IO.File.Exists(kept))
-        Assert.Contains(Path.Combine(folder, "c") & ";", output)
+        Assert.Contains(Path.Combine(folder, "a") & ";", output)
+
+        ' Without -r the start folder stays even when the run empties it.
+        Run("-dch", "-p", Path.GetDirectoryName(kept), "-i", "0", "-m", "*.log", "-d", "-ld")
+        Assert.False(IO.File.Exists(kept))
+        Assert.Single(Directory.GetFiles(Path.GetDirectoryName(kept), "log_*.txt"))
     End Sub
 
     <Fact>
@@ -150,13 +155,24 @@ Public Class DeleteOldFilesTests
     Public Sub ExcludedTypesAndFoldersAreKept()
         Dim log = MakeFile("a.log", 60)
         Dim tmp = MakeFile("b.tmp", 60)
+        Dim upper = MakeFile("e.TXT", 60)
         Dim excluded = MakeFile("keep\deep\c.log", 60)
         Dim other = MakeFile("other\d.log", 60)
-        Run("-dch", "-p", folder, "-i", "30", "-m", "*.*", "-r", "-et", "*.tmp,*.txt", "-ed", Path.Combine(folder, "keep"))
+        Dim excludedAsTyped = MakeFile("typed\f.log", 60)
+        Run("-dch", "-p", folder, "-i", "30", "-m", "*.*", "-r", "-et", "*.tmp,*.txt", "-ed", Path.Combine(folder, "TYPED") & "\," & Path.Combine(folder, "keep"))
         Assert.False(IO.File.Exists(log))
         Assert.True(IO.File.Exists(tmp))
+        Assert.True(IO.File.Exists(upper))
         Assert.True(IO.File.Exists(excluded))
         Assert.False(IO.File.Exists(other))
+        Assert.True(IO.File.Exists(excludedAsTyped))
+
+        ' Types may be given without the dot.
+        log = MakeFile("g.log", 60)
+        Run("-dch", "-p", folder, "-i", "30", "-m", "*.*", "-et", "tmp,txt")
+        Assert.False(IO.File.Exists(log))
+        Assert.True(IO.File.Exists(tmp))
+        Assert.True(IO.File.Exists(upper))
     End Sub
 
     <Fact>
@@ -171,6 +187,25 @@ Public Class DeleteOldFilesTests
         Assert.True(IO.File.Exists(opened))
         Run("-dcr", "-p", folder, "-i", "30", "-m", "*.log", "-eop", "1", "-ech", "10")
         Assert.False(IO.File.Exists(opened))
+    End Sub
+
+    ' Root may delete any file or folder that is not made immutable (chattr +i).
+    <Fact>
+    Public Sub WhatCannotBeDeletedIsReportedAndTheRunGoesOnToItsLog()
+        Dim stuck = MakeFile("a.log", 60)
+        Dim old = MakeFile("b.log", 60)
+        Dim stuckFolder = Directory.CreateDirectory(Path.Combine(folder, "stuck")).FullName
+        Dim immutable = """" & stuck & """ """ & stuckFolder & """"
+        Process.Start("chattr", "+i " & immutable).WaitForExit()
+        Try
+            Dim output = Run("-dch", "-p", folder, "-i", "30", "-m", "*.log", "-r", "-d", "-ld")
+            Assert.Contains("Файл " & stuck & " не удален", output)
+            Assert.Contains("Каталог " & stuckFolder & " не удален", output)
+            Assert.False(IO.File.Exists(old))
+            Assert.Equal(old & ";" & vbCrLf, LogIn(folder))
+        Finally
+            Process.Start("chattr", "-i " & immutable).WaitForExit()
+        End Try
     End Sub
 
     <Fact>
