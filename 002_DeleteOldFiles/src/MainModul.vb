@@ -46,13 +46,10 @@ Module MainModul
         Dim intParamsLength As Integer
         Dim strCurrentParams As String 'переменная в которую за один проход загружается очередной входной параметр
         Dim intErrStatus As Integer = 0
-        Dim strErrMessage As String
         Dim boolAnalizeResult As Boolean = True 'переменная в которую помещается результат анализа  параметров
         Dim blComparisonResult As Boolean = False 'переменная в которую помещается результат сравнения имени исключенного каталога с рабочими каталогами
         Dim intStrTypeLogCount As Integer = 0
-        Dim blStrTypeLog As Boolean 'переменная используется при проверки наличия (устанавливас в ТРУ) или отсутствия лог параметра при просмотре параметров до удаления
-        Dim intVerifyParamCount As Integer = 0
-        Dim intVerifyParamCount2 As Integer = 0 'переменная используется при проверки наличия заданных всех обязательных параметров
+        Dim intVerifyParamCount As Integer = 0 'переменная используется при проверки наличия заданных всех обязательных параметров
 
         Dim countParamsMode As Integer
 
@@ -87,13 +84,13 @@ Module MainModul
                             ErrAlize(intErrStatus)
                             Return
                         Else
-                            intVerifyParamCount2 = intVerifyParamCount2 + 1
+                            intVerifyParamCount = intVerifyParamCount + 1
                         End If
                     Case "-i"
                         ' The value is converted implicitly; a non-numeric value raises an error
                         ' that err1 reports.
                         intInterval = inputParameters(i + 1)
-                        intVerifyParamCount2 = intVerifyParamCount2 + 1
+                        intVerifyParamCount = intVerifyParamCount + 1
                     Case "-l"
                         blCreateLog = True
                         strTypeLog = "l"
@@ -103,10 +100,10 @@ Module MainModul
                         ' -t and -m set the same mask and both count as the one required mask
                         ' option.
                         strMaskFile = inputParameters(i + 1)
-                        intVerifyParamCount2 = intVerifyParamCount2 + 1
+                        intVerifyParamCount = intVerifyParamCount + 1
                     Case "-m"
                         strMaskFile = inputParameters(i + 1)
-                        intVerifyParamCount2 = intVerifyParamCount2 + 1
+                        intVerifyParamCount = intVerifyParamCount + 1
                     Case "-r"
                         blIncludSubdir = True
                         Continue For
@@ -152,17 +149,17 @@ Module MainModul
                     Case "-dcr" 'изменение названия операции удаления файлов(режим удаления файлов по дате создания)
                         blDeletingCreate = True
                         intDeletingMode = 1
-                        intVerifyParamCount2 = intVerifyParamCount2 + 1
+                        intVerifyParamCount = intVerifyParamCount + 1
                         Continue For
                     Case "-dch" 'изменение названия операции удаления файлов(режим удаления файлов по дате изменения)
                         blDeletingChange = True
                         intDeletingMode = 2
-                        intVerifyParamCount2 = intVerifyParamCount2 + 1
+                        intVerifyParamCount = intVerifyParamCount + 1
                         Continue For
                     Case "-dop" 'изменение названия операции удаления файлов(режим удаления файлов по дате открытия)
                         blDeletingOpen = True
                         intDeletingMode = 3
-                        intVerifyParamCount2 = intVerifyParamCount2 + 1
+                        intVerifyParamCount = intVerifyParamCount + 1
                         Continue For
                     Case "-eop" 'исключение файлов по дате чтения в дополнение к дате создания
                         intIntervalOpenFile = inputParameters(i + 1)
@@ -234,7 +231,7 @@ Module MainModul
             ' -p, -i, -m or -t, and the mode option each add one, so a full set gives 4, e.g. -dcr
             ' -p C:\x -i 30 -m *.log. Every occurrence adds one, so the count is of occurrences,
             ' not of distinct options.
-            If intVerifyParamCount2 < 4 Then
+            If intVerifyParamCount < 4 Then
                 intErrStatus = 10
                 ErrAlize(intErrStatus)
                 Return
@@ -334,13 +331,11 @@ err1:
     End Sub
 
     Public Sub DeleteFilesFromParentDirectory(ByVal strPath As String)
-        Dim ChekFileInfo As System.IO.FileInfo
         Dim strFindFile As String 'временная переменная в которую заносится найденный файл
         Dim strMm As Long  'Количество дней за вычетом которых файл удаляется
         Dim strDdateDelete As Date
         Dim strDdeleteChange As Date 'переменная в которую записывается дата изменения файла
         Dim strDdeleteOpen As Date 'переменная в которую записывается дата открытия файла
-        Dim strDdeleteInterval As Long 'переменная задающая интервал
         Dim strDdeleteInterval2 As Long 'переменная задающая интервал для файлов по дате изменения
         Dim strDdeleteInterval3 As Long 'переменная задающая интервал для файлов по дате чтения
         Dim blFileDelete As Boolean = True 'переменная отвечает за то будут удаляться файл или нет
@@ -498,7 +493,6 @@ errDelete:
         Dim intSring As Integer 'переменная в которой хранится результат сравнения текущей строки
         Dim strCurrentArr() As String 'в этот массив сохраняются все маски
         Dim intI As Integer
-        Dim strCurentString As String
 
         ' The result is 0 when the extension matches any entry; otherwise it is the nonzero result
         ' of the last comparison, so callers test only for 0. Split always yields at least one
@@ -542,7 +536,6 @@ errDelete:
         'директорий перечисленных в переменной strExludeDirectory
         Dim intCompDir As Integer
         Dim blCompFull As Boolean = False
-        Dim strCompDir As String
         Dim strCompDirArr() As String 'в этот массив сохраняются все директории
         Dim intI As Integer
 
@@ -589,8 +582,6 @@ errDelete:
 
     Public Sub DeleteFoldersFromParentDirectory(ByVal strPath As String)
         Dim strFindFolder As String 'временная переменная в которую заносится найденный каталог
-        Dim strFindFolder2 As String
-        Dim strCurrentFolder As String
         Dim strFindFile As String 'временная переменная в которую заносится найденный файл
 
         ' These counters are module fields shared with file deletion. Resetting them here keeps
@@ -647,7 +638,6 @@ errDelete:
             For Each strFindFolder In My.Computer.FileSystem.GetDirectories(strPath)
                 strFindFolder2 = My.Computer.FileSystem.GetDirectoryInfo(strFindFolder).FullName
                 resComparison = ComparisonDirectory(strExludeDirectory, strFindFolder2)
-                strFindFolder2 = My.Computer.FileSystem.GetDirectoryInfo(strFindFolder).FullName
                 If resComparison = False Then
                     DeleteFoldersFromSubDirectory(strFindFolder2)
                     DeleteFoldersFromParentDirectory(strFindFolder2)
@@ -737,13 +727,7 @@ errDelete:
         Dim intCountChar As Integer
         Dim charInputParamsFunc() As Char
         Dim blAnalizeInputParamsFunc As Boolean = True
-        Dim blAnalizeLogFileDirFunc As Boolean = True
-        Dim strCurrentString, strCurrentString2 As String
-        Dim intCurrentString As Integer
-        Dim intCurrentString2 As Integer
-        Dim intCurrentString3 As Integer
 
-        intCurrentString = 0
         'анализ осуществляется на наличие в строке символа "
         charInputParamsFunc = strInputParamsFunc.ToCharArray
         intCountChar = charInputParamsFunc.Length
@@ -760,8 +744,8 @@ errDelete:
     Public Function GetWindowsVersion()
         Dim strVersion As String
         ' Left takes the first three characters, so "6.1.7601.65536" gives "6.1".
-        Dim strOsVersion2 As String = System.Environment.OSVersion.Version.ToString
-        strVersion = Left(strOsVersion2, 3)
+        Dim strOsVersion As String = System.Environment.OSVersion.Version.ToString
+        strVersion = Left(strOsVersion, 3)
         Return strVersion
     End Function
 
