@@ -332,12 +332,12 @@ err1:
 
     Public Sub DeleteFilesFromParentDirectory(ByVal strPath As String)
         Dim strFindFile As String 'временная переменная в которую заносится найденный файл
-        Dim strMm As Long  'Количество дней за вычетом которых файл удаляется
-        Dim strDdateDelete As Date
-        Dim strDdeleteChange As Date 'переменная в которую записывается дата изменения файла
-        Dim strDdeleteOpen As Date 'переменная в которую записывается дата открытия файла
-        Dim strDdeleteInterval2 As Long 'переменная задающая интервал для файлов по дате изменения
-        Dim strDdeleteInterval3 As Long 'переменная задающая интервал для файлов по дате чтения
+        Dim lngFileAge As Long  'Количество дней за вычетом которых файл удаляется
+        Dim dateFile As Date
+        Dim dateChange As Date 'переменная в которую записывается дата изменения файла
+        Dim dateOpen As Date 'переменная в которую записывается дата открытия файла
+        Dim lngChangeAge As Long 'переменная задающая интервал для файлов по дате изменения
+        Dim lngOpenAge As Long 'переменная задающая интервал для файлов по дате чтения
         Dim blFileDelete As Boolean = True 'переменная отвечает за то будут удаляться файл или нет
 
         ' Reset on every call because this routine runs once for each visited folder.
@@ -367,27 +367,27 @@ err1:
                 blFileDelete = True
 
                 If blDeletingCreate Then
-                    strDdateDelete = fileInfoObj.CreationTime
+                    dateFile = fileInfoObj.CreationTime
                     ' DateDiff from now to a past date is negative, so negating it gives the days
                     ' elapsed. A file created 40 days ago gives 40, and with -i 30 it qualifies
                     ' because the test is >=.
-                    strMm = DateDiff(DateInterval.Day, dateNow, strDdateDelete) * -1
+                    lngFileAge = DateDiff(DateInterval.Day, dateNow, dateFile) * -1
                     'проверки на исключение файлов по дате изменения
                     If blExludeFilesWithChangeDate = True Then
-                        strDdeleteChange = fileInfoObj.LastWriteTime
-                        strDdeleteInterval2 = DateDiff(DateInterval.Day, dateNow, strDdeleteChange) * -1
+                        dateChange = fileInfoObj.LastWriteTime
+                        lngChangeAge = DateDiff(DateInterval.Day, dateNow, dateChange) * -1
                         ' A file written within the -ech interval is kept, measured from now like
                         ' the main age. With -ech 7, a file changed 7 days ago or less stays.
-                        If strDdeleteInterval2 <= intIntervalChangeFile Then
+                        If lngChangeAge <= intIntervalChangeFile Then
                             blFileDelete = False
                         End If
                     End If
 
                     'проверка на исключение файлов по дате чтения
                     If blExludeFilesWithOpenDate = True Then
-                        strDdeleteOpen = fileInfoObj.LastAccessTime
-                        strDdeleteInterval3 = DateDiff(DateInterval.Day, dateNow, strDdeleteOpen) * -1
-                        If strDdeleteInterval3 <= intIntervalOpenFile Then
+                        dateOpen = fileInfoObj.LastAccessTime
+                        lngOpenAge = DateDiff(DateInterval.Day, dateNow, dateOpen) * -1
+                        If lngOpenAge <= intIntervalOpenFile Then
                             blFileDelete = False
                         End If
                     End If
@@ -395,31 +395,31 @@ err1:
 
                     ' Only one mode flag can be set by this point, so at most one of these blocks
                     ' runs per file.
-                    If strMm >= intInterval And blFileDelete Then
+                    If lngFileAge >= intInterval And blFileDelete Then
                         DeleteFile(blExludeType, blVeiwDeletingFiles, blDeleteToRecycleBin, strFindFile)
                     End If
                 End If
                 If blDeletingChange Then
-                    strDdateDelete = fileInfoObj.LastWriteTime
-                    strMm = DateDiff(DateInterval.Day, dateNow, strDdateDelete) * -1
+                    dateFile = fileInfoObj.LastWriteTime
+                    lngFileAge = DateDiff(DateInterval.Day, dateNow, dateFile) * -1
                     'проверка на исключение файлов по дате чтения
                     If blExludeFilesWithOpenDate = True Then
-                        strDdeleteOpen = fileInfoObj.LastAccessTime
-                        strDdeleteInterval3 = DateDiff(DateInterval.Day, dateNow, strDdeleteOpen) * -1
-                        If strDdeleteInterval3 <= intIntervalOpenFile Then
+                        dateOpen = fileInfoObj.LastAccessTime
+                        lngOpenAge = DateDiff(DateInterval.Day, dateNow, dateOpen) * -1
+                        If lngOpenAge <= intIntervalOpenFile Then
                             blFileDelete = False
                         End If
                     End If
-                    If strMm >= intInterval And blFileDelete Then
+                    If lngFileAge >= intInterval And blFileDelete Then
                         DeleteFile(blExludeType, blVeiwDeletingFiles, blDeleteToRecycleBin, strFindFile)
                     End If
                 End If
                 If blDeletingOpen Then
-                    strDdateDelete = fileInfoObj.LastAccessTime
-                    strMm = DateDiff(DateInterval.Day, dateNow, strDdateDelete) * -1
+                    dateFile = fileInfoObj.LastAccessTime
+                    lngFileAge = DateDiff(DateInterval.Day, dateNow, dateFile) * -1
                     ' No extra exclusions apply in -dop mode; Main has already rejected -ech and
                     ' -eop together with it.
-                    If strMm >= intInterval Then
+                    If lngFileAge >= intInterval Then
                         DeleteFile(blExludeType, blVeiwDeletingFiles, blDeleteToRecycleBin, strFindFile)
                     End If
                 End If
@@ -490,7 +490,7 @@ errDelete:
         Dim intMaskNumber As Integer 'переменная в которой хранится число масок
         Dim intChar As Integer 'переменная в которой хранится символ с которого
         'удаляется строка(начало удаляемой строки это начиная с указанного индекса и до конца)
-        Dim intSring As Integer 'переменная в которой хранится результат сравнения текущей строки
+        Dim intCompareResult As Integer 'переменная в которой хранится результат сравнения текущей строки
         Dim strCurrentArr() As String 'в этот массив сохраняются все маски
         Dim intI As Integer
 
@@ -513,18 +513,18 @@ errDelete:
         'и сравнивают с расширением файла
         For intI = 0 To intMaskNumber - 1
             If strCurrentArr(intI) = ".*" Then
-                intSring = 0
+                intCompareResult = 0
             Else
                 ' The comparison ignores case, so ".LOG" matches ".log". ".*" matches every extension.
-                intSring = String.Compare(strCurrentArr(intI), strCurrentExtension, True)
+                intCompareResult = String.Compare(strCurrentArr(intI), strCurrentExtension, True)
             End If
 
-            If intSring = 0 Then
+            If intCompareResult = 0 Then
                 Exit For
             End If
         Next
 
-        Return intSring
+        Return intCompareResult
     End Function
 
     ''' <summary>
