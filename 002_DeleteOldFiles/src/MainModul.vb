@@ -71,7 +71,7 @@ Module MainModul
                 '----------------------------------------------------------------------------------------------------------
                 ' optionsHelp вывод подсказки
                 '-----------------------------------------------------------------------------------------------------------
-                strCurrentParams = inputParameters(i).ToString
+                strCurrentParams = inputParameters(i)
                 Select Case strCurrentParams
                     Case "-h"
                         HelpProgramm()
@@ -505,9 +505,9 @@ errDelete:
             ' Each entry is cut to start at its first dot: "*.log" becomes ".log" and "a.tar.gz"
             ' becomes ".tar.gz". An entry with no dot is taken as the extension itself: "log"
             ' becomes ".log" and "*" becomes ".*".
-            intChar = strCurrentArr(intI).ToString.IndexOf(".")
+            intChar = strCurrentArr(intI).IndexOf(".")
             If intChar = -1 Then strCurrentArr(intI) = "." & strCurrentArr(intI) : intChar = 0
-            strCurrentArr(intI) = strCurrentArr(intI).ToString.Substring(intChar)
+            strCurrentArr(intI) = strCurrentArr(intI).Substring(intChar)
         Next
         'в приведенном ниже фрагменте кода анализируется полученный массив с расширениями
         'и сравнивают с расширением файла
@@ -733,7 +733,7 @@ errDelete:
         intCountChar = charInputParamsFunc.Length
         For intI = 0 To intCountChar - 1
             Select Case CStr(charInputParamsFunc(intI))
-                Case """".ToString
+                Case """"
                     blAnalizeInputParamsFunc = False
                     Return blAnalizeInputParamsFunc
             End Select
