@@ -2,7 +2,7 @@ Imports Microsoft.Win32
 Public Class frmAttentionForm
 
 
-    Private Sub TextBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtAttention.TextChanged
+    Private Sub txtAttention_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtAttention.TextChanged
 
     End Sub
 

@@ -532,7 +532,7 @@ Public Class frmMainForm
         ' Переменная удаления в корзину
         Dim DeleteInRecycleBinDF As String = ""
         ' Ключ режима удаления
-        Dim DeleteFolder As String = ""
+        Dim DeleteModeDF As String = ""
         ' Директория исключаемая
         Dim ExcludeDirectory As String = ""
         ' Расширение исключаемых файлов
@@ -544,14 +544,14 @@ Public Class frmMainForm
         ' Скрипт удаления старых файлов
         Dim strExpresiion As String
         ' Ключ логирования
-        Dim CorpLogIn As String = ""
+        Dim LogDF As String = ""
         ' Строка показа удаляемых файлов
         Dim ShowDeleteFiles As String = ""
         ' Путь к файлу лога
         Dim PathLog As String = ""
         ' Вычисление переменных
         ' Путь к исполняемому файлу программы
-        Dim EDlog As String = ""
+        Dim ProgramPath As String = ""
         ' Путь к папке с удаляемыми файлами
         Dim strBaseDirectoryNFiles As String = ""
         ' Проверка на не заполенность пути к программе
@@ -561,7 +561,7 @@ Public Class frmMainForm
         End If
         ' The executable path is wrapped in quotes so a program folder with spaces stays one
         ' argument. For example, C:\My Tools gives "C:\My Tools\DeleteOldFiles.exe".
-        EDlog = """" & txtProgramFolder.Text & "\DeleteOldFiles.exe" & """"
+        ProgramPath = """" & txtProgramFolder.Text & "\DeleteOldFiles.exe" & """"
 
         ' Каталог с файлами для удаления
         If txtDFFoldrer.Text = "" Then
@@ -655,29 +655,29 @@ Public Class frmMainForm
         End If
         ' Опция записи лога запуска файла
         If blEnableLog Then
-            ' intLogType starts at -1. No case matches that value, so CorpLogIn stays empty until
+            ' intLogType starts at -1. No case matches that value, so LogDF stays empty until
             ' a log radio button has been chosen.
             Select Case intLogType
                 Case 0
-                    CorpLogIn = " -l" ' Запись лог-файла в папку программы
+                    LogDF = " -l" ' Запись лог-файла в папку программы
                 Case 1
-                    CorpLogIn = " -ld" ' Запись лог-файла в папку с удаляемыми файлами
+                    LogDF = " -ld" ' Запись лог-файла в папку с удаляемыми файлами
                 Case 2
                     ' The custom log folder is quoted (see PathLog), so a path with spaces stays
                     ' one argument after -lf.
-                    CorpLogIn = " -lf " + PathLog ' Запись лог-файла в указанную папку
+                    LogDF = " -lf " + PathLog ' Запись лог-файла в указанную папку
             End Select
         Else
-            CorpLogIn = ""
+            LogDF = ""
         End If
         ' Режим удаления
         Select Case intRezhimDF
             Case 0
-                DeleteFolder = " -dcr"
+                DeleteModeDF = " -dcr"
             Case 1
-                DeleteFolder = " -dch"
+                DeleteModeDF = " -dch"
             Case 2
-                DeleteFolder = " -dop"
+                DeleteModeDF = " -dop"
         End Select
 
         ' Удаление проверяем из подкаталогов
@@ -706,8 +706,8 @@ Public Class frmMainForm
             ShowDeleteFiles = ""
         End If
         ' итоговая сборка скрипта 
-        strExpresiion = EDlog + DeleteFolder + " -p " + strBaseDirectoryNFiles + " -i " + strInterval + " -m " + _
-                        strMaskDF + CorpLogIn + RecursiveDF + DeleteEmptyDF + DeleteInRecycleBinDF + _
+        strExpresiion = ProgramPath + DeleteModeDF + " -p " + strBaseDirectoryNFiles + " -i " + strInterval + " -m " + _
+                        strMaskDF + LogDF + RecursiveDF + DeleteEmptyDF + DeleteInRecycleBinDF + _
                         ShowDeleteFiles + ExcludeTypeFiles + ExcludeDirectory + IntervalChangeDF + IntervalOpenDF
         ' The switches are joined in a fixed order: executable, mode, -p folder, -i interval, -m
         ' mask, then the optional switches. For example, program folder C:\Tools, target D:\Logs,
