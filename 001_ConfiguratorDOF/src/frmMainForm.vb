@@ -320,11 +320,9 @@ Public Class frmMainForm
     End Sub
     Private Sub btnCreateExpression_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCreateExpression.Click
         ' Создание выражения для удаляющей старые файлы 
-        Dim strExpression As String
         ' An empty result still replaces the field, so a failed validation also clears commands
         ' built earlier.
-        strExpression = CreateDeleteOldFileString()
-        txtExpressionDF.Text = strExpression
+        txtExpressionDF.Text = CreateDeleteOldFileString()
         If txtExpressionDF.Text <> "" Then
             ' Вкл. кнопки добавления команды , очистки командной строки  запуска процессов
             btnCreateBatFile.Enabled = True
@@ -843,12 +841,8 @@ Public Class frmMainForm
     ''' filled field is selected whole so typing replaces the old value.
     ''' </summary>
     Private Sub mtbIntervalChF_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles mtbIntervalChF.MouseClick
-        ' Предварительное присвоение значения переменной свойство поля
-        Dim mtbAtt As String
-        ' Записываем в переменну текст из свойства
-        mtbAtt = mtbIntervalChF.Text
         ' Проверка на то, что строка пустая
-        If mtbAtt = "" Then
+        If mtbIntervalChF.Text = "" Then
             mtbIntervalChF.SelectionStart = 0
         Else
             'В остальных событиях выделяет всю строку
@@ -862,12 +856,8 @@ Public Class frmMainForm
     ''' Same caret rule as the change-date interval field.
     ''' </summary>
     Private Sub mtbIntervalOF_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles mtbIntervalOF.MouseClick
-        ' Предварительное присвоение значения переменной свойство поля
-        Dim mtbAtt As String
-        ' Записываем в переменну текст из свойства
-        mtbAtt = mtbIntervalOF.Text
         ' Проверка на то, что строка пустая
-        If mtbAtt = "" Then
+        If mtbIntervalOF.Text = "" Then
             mtbIntervalOF.SelectionStart = 0
         Else
             'В остальных событиях выделяет всю строку
@@ -880,12 +870,8 @@ Public Class frmMainForm
     ''' Same caret rule for the main interval field.
     ''' </summary>
     Private Sub mtbIntervalDF_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mtbIntervalDF.Click
-        ' Предварительное присвоение значения переменной свойство поля
-        Dim mtbAtt As String
-        ' Записываем в переменну текст из свойства
-        mtbAtt = mtbIntervalDF.Text
         ' Проверка на то, что строка пустая
-        If mtbAtt = "" Then
+        If mtbIntervalDF.Text = "" Then
             mtbIntervalDF.SelectionStart = 0
         Else
             'В остальных событиях выделяет всю строку
